@@ -34,6 +34,38 @@ Public Class FrmMainTests
         Return f
     End Function
 
+    ' ffmpeg makes a one-second tone in the test folder
+    Private Function MakeInput(name As String) As String
+        Process.Start(New ProcessStartInfo("ffmpeg", "-loglevel error -f lavfi -i sine=duration=1 " & name) With {.UseShellExecute = False}).WaitForExit()
+        Return Path.Combine(dir, name)
+    End Function
+
+    ' Runs act and, once a modal dialog opens meanwhile, answer on it
+    Private Shared Sub WithDialog(act As Action, answer As Action(Of Form))
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms
+                                       If frm.Modal Then
+                                           t.Stop()
+                                           answer(frm)
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+        End Using
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(parent As Control, match As Func(Of T, Boolean)) As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T AndAlso match(DirectCast(c, T)) Then Return DirectCast(c, T)
+            Dim inner = Find(c, match)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
     <Fact>
     Public Sub Start_ChecksForFfmpegInCurrentDirectory()
         Using f = Open()
@@ -47,6 +79,91 @@ Public Class FrmMainTests
             Assert.Equal("エラー:ffmpeg.exeがありません", f.lblStatus.Text)
             Assert.False(f.btnOpen.Enabled Or f.btnJob.Enabled)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Browse_TakesTheFileChosenInTheDialog()
+        Dim tone = MakeInput("tone.mp3")
+        Using f = Open()
+            f.btnJob.Enabled = False
+            WithDialog(AddressOf f.btnOpen.PerformClick,
+                       Sub(dlg)
+                           Find(Of ComboBox)(dlg, Function(c) c.GetType() Is GetType(ComboBox) And c.Text = "").Text = tone
+                           Find(Of Button)(dlg, Function(b) b.Text = "Open").PerformClick()
+                       End Sub)
+            Assert.Equal(tone, f.txtPathName.Text)
+            Assert.True(f.btnJob.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Convert_DroppedFileToWavForTheChosenChannel()
+        Dim tone = MakeInput("tone.mp3")
+        Dim wav = Path.Combine(dir, "2.wav")
+        Using f = Open()
+            Assert.Equal(DragDropEffects.Copy, f.Drop({tone}))
+            f.cboNumber.SelectedIndex = 1
+            f.btnJob.PerformClick()
+            Assert.EndsWith("出力完了", f.lblStatus.Text)
+        End Using
+        ' ffmpeg runs in the background: the RIFF size is right once it has finished
+        Dim head As Byte() = {}
+        For i = 1 To 100
+            If File.Exists(wav) Then head = File.ReadAllBytes(wav)
+            If head.Length > 44 AndAlso BitConverter.ToInt32(head, 4) = head.Length - 8 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(head, 0, 4))
+        Assert.Equal("WAVE", Text.Encoding.ASCII.GetString(head, 8, 4))
+        Assert.Equal(1S, BitConverter.ToInt16(head, 22))
+        Assert.Equal(22050, BitConverter.ToInt32(head, 24))
+        Assert.Equal(16S, BitConverter.ToInt16(head, 34))
+    End Sub
+
+    <Fact>
+    Public Sub Drop_TakesOneAudioFileOnly()
+        Dim tone = MakeInput("tone.WAV")
+        Using f = Open()
+            Assert.Equal(DragDropEffects.Copy, f.Drop({tone}))
+            Assert.Equal(tone, f.txtPathName.Text)
+            Assert.True(f.btnJob.Enabled)
+            Assert.Equal(DragDropEffects.Copy, f.Drop({Path.Combine(dir, "ffmpeg.exe")}))
+            Assert.Equal(tone, f.txtPathName.Text)
+            Assert.False(f.btnJob.Enabled)
+            Assert.Equal(DragDropEffects.None, f.Drop({tone, tone}))
+            Assert.Equal(DragDropEffects.None, f.Drop(tone, DataFormats.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Convert_WithTheInputGone_ReportsItAndWritesNothing()
+        Dim tone = MakeInput("tone.mp3")
+        Using f = Open()
+            f.Drop({tone})
+            File.Delete(tone)
+            f.btnJob.PerformClick()
+            Assert.Equal("エラー:入力ファイルがありません", f.lblStatus.Text)
+        End Using
+        Assert.False(File.Exists(Path.Combine(dir, "1.wav")))
+    End Sub
+
+    <Fact>
+    Public Sub Convert_AsksBeforeOverwriting()
+        Dim tone = MakeInput("tone.mp3")
+        Dim wav = Path.Combine(dir, "1.wav")
+        File.WriteAllText(wav, "keep")
+        Using f = Open()
+            f.Drop({tone})
+            Dim question As String = Nothing
+            WithDialog(AddressOf f.btnJob.PerformClick,
+                       Sub(box)
+                           question = box.Text
+                           Find(Of Button)(box, Function(b) b.Text = "No").PerformClick()
+                       End Sub)
+            Assert.Equal("確認", question)
+            Assert.Equal("", f.lblStatus.Text)
+        End Using
+        Assert.Equal("keep", File.ReadAllText(wav))
     End Sub
 
 End Class
