@@ -166,4 +166,19 @@ Public Class FrmMainTests
         Assert.Equal("keep", File.ReadAllText(wav))
     End Sub
 
+    <Fact>
+    Public Sub About_ShowsNameAndVersion_AndOkClosesIt()
+        Using f = Open()
+            Dim about As AboutBox1 = Nothing
+            Dim shown As String = Nothing
+            WithDialog(AddressOf f.mnuAbout.PerformClick,
+                       Sub(dlg)
+                           about = DirectCast(dlg, AboutBox1)
+                           shown = about.lblProductName.Text & " " & about.lblVersion.Text
+                           about.btnOK.PerformClick()
+                       End Sub)
+            Assert.Equal("WSコンバータ Version 1.0.0.0", shown)
+            Assert.False(about.Visible)
+        End Using
+    End Sub
 End Class
