@@ -100,9 +100,14 @@ Public Class FrmMainTests
     Public Sub Convert_DroppedFileToWavForTheChosenChannel()
         Dim tone = MakeInput("tone.mp3")
         Dim wav = Path.Combine(dir, "2.wav")
+        ' the file manager stand-in writes down the folder it was asked to show
+        Dim shown = Path.Combine(dir, "shown.txt")
+        File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & shown & vbLf)
+        Process.Start("chmod", "+x xdg-open").WaitForExit()
         Using f = Open()
             Assert.Equal(DragDropEffects.Copy, f.Drop({tone}))
             f.cboNumber.SelectedIndex = 1
+            f.chkShow.Checked = True
             f.btnJob.PerformClick()
             Assert.EndsWith("出力完了", f.lblStatus.Text)
         End Using
@@ -118,6 +123,7 @@ Public Class FrmMainTests
         Assert.Equal(1S, BitConverter.ToInt16(head, 22))
         Assert.Equal(22050, BitConverter.ToInt32(head, 24))
         Assert.Equal(16S, BitConverter.ToInt16(head, 34))
+        Assert.Equal(dir & vbLf, File.ReadAllText(shown))
     End Sub
 
     <Fact>
