@@ -75,12 +75,18 @@ Public Class frmMain
         '16bitPCM/22.05kHz/mono（singleチャンネル）に変換する
         args = "-i """ & InputFile & """" & " -y -ar 22050 -ac 1 """ & exportPathName & """"
 
-        Dim exe As New Process()
-        exe.StartInfo.FileName = ExeName
-        exe.StartInfo.Arguments = args
-        exe.StartInfo.WindowStyle = ProcessWindowStyle.Hidden 'ウィンドウ非表示
+        Using exe As New Process()
+            exe.StartInfo.FileName = ExeName
+            exe.StartInfo.Arguments = args
+            exe.StartInfo.WindowStyle = ProcessWindowStyle.Hidden 'ウィンドウ非表示
 
-        exe.Start()
+            exe.Start()
+            exe.WaitForExit()
+            If exe.ExitCode <> 0 Then
+                lblStatus.Text = "エラー:変換に失敗しました"
+                Exit Sub
+            End If
+        End Using
         If chkShow.Checked Then
             Process.Start(exportDir)  'エクスプローラで表示
         End If

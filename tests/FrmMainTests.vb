@@ -111,13 +111,9 @@ Public Class FrmMainTests
             f.btnJob.PerformClick()
             Assert.EndsWith("出力完了", f.lblStatus.Text)
         End Using
-        ' ffmpeg runs in the background: the RIFF size is right once it has finished
-        Dim head As Byte() = {}
-        For i = 1 To 100
-            If File.Exists(wav) Then head = File.ReadAllBytes(wav)
-            If head.Length > 44 AndAlso BitConverter.ToInt32(head, 4) = head.Length - 8 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        ' ffmpeg has finished by then: the RIFF size is already right
+        Dim head = File.ReadAllBytes(wav)
+        Assert.Equal(head.Length - 8, BitConverter.ToInt32(head, 4))
         Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(head, 0, 4))
         Assert.Equal("WAVE", Text.Encoding.ASCII.GetString(head, 8, 4))
         Assert.Equal(1S, BitConverter.ToInt16(head, 22))
@@ -142,10 +138,13 @@ Public Class FrmMainTests
     End Sub
 
     <Fact>
-    Public Sub Convert_WithTheInputGone_ReportsItAndWritesNothing()
-        Dim tone = MakeInput("tone.mp3")
+    Public Sub Convert_WithTheInputUnreadableOrGone_ReportsItAndWritesNothing()
+        Dim tone = Path.Combine(dir, "tone.mp3")
+        File.WriteAllText(tone, "not audio")
         Using f = Open()
             f.Drop({tone})
+            f.btnJob.PerformClick()
+            Assert.Equal("エラー:変換に失敗しました", f.lblStatus.Text)
             File.Delete(tone)
             f.btnJob.PerformClick()
             Assert.Equal("エラー:入力ファイルがありません", f.lblStatus.Text)
