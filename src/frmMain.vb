@@ -128,9 +128,9 @@ Public Class frmMain
     Private Sub frmMain_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' ドロップされたのがファイルの時
-            Dim fileName = DirectCast(e.Data.GetData(DataFormats.FileDrop, False), String())
+            Dim fileNames = DirectCast(e.Data.GetData(DataFormats.FileDrop, False), String())
             'ドラッグされたファイルの数は1のときだけ受け入れ
-            If fileName.Length = 1 Then
+            If fileNames.Length = 1 Then
                 e.Effect = DragDropEffects.Copy
             Else
                 e.Effect = DragDropEffects.None
@@ -143,10 +143,10 @@ Public Class frmMain
 
     Private Sub frmMain_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
 
-        Dim fileName = DirectCast(e.Data.GetData(DataFormats.FileDrop, False), String())
+        Dim fileNames = DirectCast(e.Data.GetData(DataFormats.FileDrop, False), String())
         ' This repeats the single-file rule from DragEnter.
-        If fileName.Length = 1 Then
-            InputFile = fileName(0)
+        If fileNames.Length = 1 Then
+            InputFile = fileNames(0)
         End If
 
     End Sub
