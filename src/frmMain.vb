@@ -101,21 +101,21 @@ Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub btnOpen_Click(sender As Object, e As EventArgs) Handles btnOpen.Click
-        Dim flst As New OpenFileDialog
+        Dim dlgOpen As New OpenFileDialog
         ' The "all files" choice still goes through the InputFile extension check.
-        flst.Filter = "音声ファイル(*.mp3;*.wma;*.wav)|*.mp3;*.wma;*.wav|すべてのファイル(*.*)|*.*"
-        flst.FilterIndex = 1
-        flst.Title = "音声ファイルを選択してください"
+        dlgOpen.Filter = "音声ファイル(*.mp3;*.wma;*.wav)|*.mp3;*.wma;*.wav|すべてのファイル(*.*)|*.*"
+        dlgOpen.FilterIndex = 1
+        dlgOpen.Title = "音声ファイルを選択してください"
         'ダイアログボックスを閉じる前に現在のディレクトリを復元する
-        flst.RestoreDirectory = True
+        dlgOpen.RestoreDirectory = True
         ' ファイルが存在しないときに、警告を表示する
-        flst.CheckFileExists = True
+        dlgOpen.CheckFileExists = True
         ' パスが存在しないときに、警告を表示する
-        flst.CheckPathExists = True
+        dlgOpen.CheckPathExists = True
 
         'OKボタンがクリックされたとき、選択したファイルの列を返す
-        If flst.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            InputFile = flst.FileName
+        If dlgOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            InputFile = dlgOpen.FileName
         End If
 
     End Sub
