@@ -27,7 +27,7 @@ Public Class frmMain
         End Get
         Set(value As String)
             'ファイル名拡張子でチェック
-            Dim ext As String = IO.Path.GetExtension(value)
+            Dim ext As String = Path.GetExtension(value)
             ' The extension test ignores case. A rejected name leaves the previous file in place
             ' but disables the convert button.
             If String.Compare(ext, ".MP3", True) = 0 Or String.Compare(ext, ".WMA", True) = 0 Or String.Compare(ext, ".WAV", True) = 0 Then
